@@ -25,7 +25,7 @@ Public Class GetTripsTestCoded
         stringHttpBody1.ContentType = "text/xml"
         ' ChrW(13)&ChrW(10) is a CRLF, and doubled quotes become literal quotes in the XML
         ' attributes.
-        stringHttpBody1.BodyString = "POST /ExpenseService/Service.asmx HTTP/1.1"&ChrW(13)&ChrW(10)&"Host: localhost"&ChrW(13)&ChrW(10)&"Content-Type: text/xml; charset=utf-8"&ChrW(13)&ChrW(10)&"Content-Length: length"&ChrW(13)&ChrW(10)&"SOAPAction: """&"http://tempuri.org/GetTrips"&""""&ChrW(13)&ChrW(10)&ChrW(13)&ChrW(10)&"<?xml version="""&"1.0"&""" encoding="""&"utf-8"&"""?>"&ChrW(13)&ChrW(10)&"<soap:Envelope xmlns:xsi="""&"http://www.w3.org/2001/XMLSchema-instance"&""" xmlns:xsd="""&"http://www.w3.org/2001/XMLSchema"&""" xmlns:soap="""&"http://schemas.xmlsoap.org/soap/envelope/"&""">"&ChrW(13)&ChrW(10)&"  <soap:Body>"&ChrW(13)&ChrW(10)&"    <GetTrips xmlns="""&"http://tempuri.org/"&""" />"&ChrW(13)&ChrW(10)&"  </soap:Body>"&ChrW(13)&ChrW(10)&"</soap:Envelope>"
+        stringHttpBody1.BodyString = "<?xml version="""&"1.0"&""" encoding="""&"utf-8"&"""?>"&ChrW(13)&ChrW(10)&"<soap:Envelope xmlns:xsi="""&"http://www.w3.org/2001/XMLSchema-instance"&""" xmlns:xsd="""&"http://www.w3.org/2001/XMLSchema"&""" xmlns:soap="""&"http://schemas.xmlsoap.org/soap/envelope/"&""">"&ChrW(13)&ChrW(10)&"  <soap:Body>"&ChrW(13)&ChrW(10)&"    <GetTrips xmlns="""&"http://tempuri.org/"&""" />"&ChrW(13)&ChrW(10)&"  </soap:Body>"&ChrW(13)&ChrW(10)&"</soap:Envelope>"
         request1.Body = stringHttpBody1
         ' Each run of the test sends only this one request.
         Me.Send(request1)

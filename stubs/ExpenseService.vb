@@ -12,11 +12,14 @@ Public Module ExpenseService
         listener.Start()
         Do
             Dim context = Await listener.GetContextAsync()
-            If New IO.StreamReader(context.Request.InputStream).ReadToEnd().Contains("<GetTrips ") Then
-                context.Response.OutputStream.Write(IO.File.ReadAllBytes(trips))
-            Else
-                context.Response.StatusCode = 400
-            End If
+            context.Response.StatusCode = 400
+            Try
+                If Xml.Linq.XDocument.Load(context.Request.InputStream).Descendants("{http://tempuri.org/}GetTrips").Any() Then
+                    context.Response.StatusCode = 200
+                    context.Response.OutputStream.Write(IO.File.ReadAllBytes(trips))
+                End If
+            Catch ex As Xml.XmlException
+            End Try
             context.Response.Close()
         Loop
     End Function
